@@ -86,13 +86,12 @@ Namespace Infragistics.Win.UltraWinToolbars
         ' captions of the manager's tools of the same keys, read after BeforeToolDropdown.
         Public Sub SetContextMenuUltra(ByVal control As Control, ByVal key As String)
             Dim menu As New ContextMenuStrip()
-            AddHandler menu.Opening, Sub(sender As Object, e As CancelEventArgs)
+            AddHandler menu.Opening, Sub()
                                          RaiseEvent BeforeToolDropdown(Me, New BeforeToolDropdownEventArgs())
                                          menu.Items.Clear()
                                          For Each tool As ToolBase In CType(FindTool(key), PopupMenuTool).Tools
                                              menu.Items.Add(If(FindTool(tool.Key), tool).SharedProps.Caption)
                                          Next
-                                         e.Cancel = False
                                      End Sub
             control.ContextMenuStrip = menu
         End Sub
