@@ -36,6 +36,14 @@ Public Class Form1Tests
         Return e.Effect
     End Function
 
+    ' Presses and releases the left button there; returns the selection length while it is down.
+    Private Function Click(ByVal position As Integer) As Integer
+        Raise("MouseDown", New MouseEventArgs(MouseButtons.Left, 1, PointAt(position).X, PointAt(position).Y, 0))
+        Dim length As Integer = form.UltraFormattedTextEditor1.EditInfo.SelectionLength
+        Raise("MouseUp", New MouseEventArgs(MouseButtons.Left, 1, PointAt(position).X, PointAt(position).Y, 0))
+        Return length
+    End Function
+
     Private Function FirstLine() As String
         Return form.UltraFormattedTextEditor1.Text.Split(ControlChars.Cr)(0)
     End Function
@@ -71,13 +79,6 @@ Public Class Form1Tests
         Raise("MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
         Assert.AreEqual(expected, FirstLine())
     End Sub
-
-    Private Function Click(ByVal position As Integer) As Integer
-        Raise("MouseDown", New MouseEventArgs(MouseButtons.Left, 1, PointAt(position).X, PointAt(position).Y, 0))
-        Dim length As Integer = form.UltraFormattedTextEditor1.EditInfo.SelectionLength
-        Raise("MouseUp", New MouseEventArgs(MouseButtons.Left, 1, PointAt(position).X, PointAt(position).Y, 0))
-        Return length
-    End Function
 
     ' The first caret move after a selection keeps it for a press inside it; the second forgets it.
     <Test> Public Sub PressRestoresASelectionOnlyUntilTheSecondCaretMove()
