@@ -133,16 +133,16 @@ Namespace Infragistics.Win.FormattedLinkLabel
             Next
         End Sub
 
-        ' Mono's RichTextBox keeps SelectionBackColor without drawing it, so the colour is also
-        ' given to the document that it draws from.
+        ' Mono's RichTextBox keeps SelectionBackColor without drawing it, so the colour is given to
+        ' the document that it draws from.
         Private Sub SetSelectionBackColor(ByVal color As Color)
-            editor.SelectionBackColor = color
             Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
             Dim document As Object = GetType(TextBoxBase).GetField("document", flags).GetValue(editor)
+            Dim toLineTag As MethodInfo = document.GetType().GetMethod("CharIndexToLineTag", flags)
             Dim first() As Object = {editor.SelectionStart, Nothing, Nothing, 0}
             Dim last() As Object = {editor.SelectionStart + editor.SelectionLength, Nothing, Nothing, 0}
-            document.GetType().GetMethod("CharIndexToLineTag", flags).Invoke(document, first)
-            document.GetType().GetMethod("CharIndexToLineTag", flags).Invoke(document, last)
+            toLineTag.Invoke(document, first)
+            toLineTag.Invoke(document, last)
             document.GetType().GetMethod("FormatText", flags).Invoke(document, _
                 New Object() {first(1), first(3) + 1, last(1), last(3) + 1, Nothing, Color.Empty, color, 2})
             editor.Invalidate()
