@@ -14,7 +14,7 @@ Public Class Form1
 
 #Region "Private Events"
 
-    Private Sub UltraFormattedTextEditor1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles UltraFormattedTextEditor1.EditStateChanged
+    Private Sub ShowTextAroundCursor(ByVal sender As Object, ByVal e As System.EventArgs) Handles UltraFormattedTextEditor1.EditStateChanged
         Dim iSelStart As Integer = UltraFormattedTextEditor1.EditInfo.SelectionStart
         ' Max and Min keep both substrings inside the text at its ends; a caret at 1 shows one
         ' character before. Line feeds appear as "#".
