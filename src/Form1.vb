@@ -30,7 +30,7 @@ Public Class Form1
         Me.UltraToolbarsManager1.Tools(1).SharedProps.Caption = "Cursor Position: " & UltraFormattedTextEditor1.EditInfo.SelectionStart
     End Sub
 
-    Private Sub OOTextbox_EditStateChanged(ByVal sender As Object, ByVal e As Infragistics.Win.FormattedLinkLabel.EditStateChangedEventArgs) Handles UltraFormattedTextEditor1.EditStateChanged
+    Private Sub UltraFormattedTextEditor1_EditStateChanged(ByVal sender As Object, ByVal e As Infragistics.Win.FormattedLinkLabel.EditStateChangedEventArgs) Handles UltraFormattedTextEditor1.EditStateChanged
         ' A collapsed selection is not recorded on the first state change after a real one, so the
         ' last non-empty range survives the click that clears it. The flag then lets the next
         ' change overwrite it, even with length 0.
@@ -46,7 +46,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub OOTextbox_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles UltraFormattedTextEditor1.MouseDown
+    Private Sub UltraFormattedTextEditor1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles UltraFormattedTextEditor1.MouseDown
         Me.bAllowDragDrop = False
         If (e.Button = MouseButtons.Left AndAlso Me.iPreviousSelectionLength > 0) Then
             Dim iPos As Integer = Me.UltraFormattedTextEditor1.EditInfo.GetCaretPositionFromMouseLocation(e.Location)
@@ -68,7 +68,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub OOTextbox_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles UltraFormattedTextEditor1.MouseMove
+    Private Sub UltraFormattedTextEditor1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles UltraFormattedTextEditor1.MouseMove
         If (Me.bAllowDragDrop = True AndAlso e.Button = MouseButtons.Left AndAlso Me.iHighlightLength > 0) Then
             Dim iPos As Integer = Me.UltraFormattedTextEditor1.EditInfo.GetCaretPositionFromMouseLocation(e.Location)
             ' The flag is cleared before DoDragDrop, so each mouse press starts at most one drag.
@@ -81,7 +81,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub rtxtSource_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles UltraFormattedTextEditor1.DragOver
+    Private Sub UltraFormattedTextEditor1_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles UltraFormattedTextEditor1.DragOver
         Try
             If e.Data.GetDataPresent(DataFormats.StringFormat) = True Then
                 ' MousePosition is in screen coordinates and must be converted before it is mapped
@@ -105,7 +105,7 @@ Public Class Form1
         End Try
     End Sub
 
-    Private Sub rtxtSource_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles UltraFormattedTextEditor1.DragDrop
+    Private Sub UltraFormattedTextEditor1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles UltraFormattedTextEditor1.DragDrop
         Try
             If e.Data.GetDataPresent(DataFormats.StringFormat) = True Then
                 Dim oText As Object = e.Data.GetData(DataFormats.StringFormat)
@@ -132,7 +132,7 @@ Public Class Form1
         End Try
     End Sub
 
-    Private Sub OOTextbox_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles UltraFormattedTextEditor1.MouseUp
+    Private Sub UltraFormattedTextEditor1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles UltraFormattedTextEditor1.MouseUp
         If Me.iHighlightLength > 0 Then
             Me.iHighlightStart = 0
             Me.iHighlightLength = 0
