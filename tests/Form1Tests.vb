@@ -38,9 +38,10 @@ Public Class Form1Tests
 
     ' Presses and releases the left button there; returns the selection length while it is down.
     Private Function Click(ByVal position As Integer) As Integer
-        Raise("MouseDown", New MouseEventArgs(MouseButtons.Left, 1, PointAt(position).X, PointAt(position).Y, 0))
+        Dim point As Point = PointAt(position)
+        Raise("MouseDown", New MouseEventArgs(MouseButtons.Left, 1, point.X, point.Y, 0))
         Dim length As Integer = form.UltraFormattedTextEditor1.EditInfo.SelectionLength
-        Raise("MouseUp", New MouseEventArgs(MouseButtons.Left, 1, PointAt(position).X, PointAt(position).Y, 0))
+        Raise("MouseUp", New MouseEventArgs(MouseButtons.Left, 1, point.X, point.Y, 0))
         Return length
     End Function
 
